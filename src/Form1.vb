@@ -74,6 +74,8 @@ Public Class Form1
     Private Sub bLoad_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bLoad.Click
         Dim file As New IO.StreamReader(tPath.Text)
         CatCount = 0
+        ReDim CatList(30)
+        ReDim CatKeys(30)
         Dim temp As String
 
         ' Reads exactly ProtosData.Length lines, so the file must hold at least 1921 records, each

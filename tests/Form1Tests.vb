@@ -91,4 +91,13 @@ Public Class Form1Tests
         Assert.Equal(420, Editor.TreeView1.Height)
         Assert.Equal(420, Editor.ListView1.Height)
     End Sub
+
+    <Fact> Public Sub LoadAgainAfterASelectionShowsEveryCategoryOfTheNewTable()
+        LoadTable(WriteTable("two.tab", "b", "a"))
+        Editor.TreeView1.SelectedNode = Editor.TreeView1.Nodes(0).Nodes(0)
+        Dim five As String = WriteTable("five.tab", "e", "d", "c", "b", "a")
+        LoadTable(five)
+        LoadTable(five)
+        Assert.Equal({"a", "b", "c", "d", "e"}, Texts(Editor.TreeView1.Nodes))
+    End Sub
 End Class
