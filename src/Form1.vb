@@ -117,12 +117,11 @@ Public Class Form1
     End Structure
 
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        ' Upper bounds, so these hold 1921 records, 401 column descriptions and 31 categories.
+        ' Upper bounds, so these hold 1921 records and 401 column descriptions; Load gives the
+        ' category lists their 31 slots.
         ReDim ProtosData(1920)
         ReDim ProtosKeys(1920)
         ReDim ProtosColumns(400)
-        ReDim CatList(30)
-        ReDim CatKeys(30)
         SetProtosColumns(ProtosColumns)
     End Sub
 
