@@ -29,8 +29,8 @@ Public Class Form1
     Private k As Integer
 
     ''' <summary>
-    ''' Keeps one entry per distinct category text, with the key of the first record seen in it;
-    ''' only 31 slots exist.
+    ''' Keeps one entry per distinct category text, with the key of the first record seen in it.
+    ''' Load gives a slot for each record.
     ''' </summary>
     Private Sub CatListAdd(ByRef entry() As String)
         Dim key As Integer = CInt(entry(0))
@@ -74,19 +74,22 @@ Public Class Form1
     Private Sub bLoad_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bLoad.Click
         Dim file As New IO.StreamReader(tPath.Text)
         CatCount = 0
-        ReDim CatList(30)
-        ReDim CatKeys(30)
+        ReDim CatList(ProtosData.Length - 1)
+        ReDim CatKeys(ProtosData.Length - 1)
         Dim temp As String
 
         ' Reads exactly ProtosData.Length lines, so the file must hold at least 1921 records, each
         ' with an integer in field 0 and a category in field 1.
-        For i = 0 To ProtosData.Length - 1
-            temp = file.ReadLine
-            ProtosData(i).data = Split(temp, vbTab)
-            ProtosKeys(i) = CInt(ProtosData(i).data(0))
-            CatListAdd(ProtosData(i).data)
-        Next
-        file.Close()
+        Try
+            For i = 0 To ProtosData.Length - 1
+                temp = file.ReadLine
+                ProtosData(i).data = Split(temp, vbTab)
+                ProtosKeys(i) = CInt(ProtosData(i).data(0))
+                CatListAdd(ProtosData(i).data)
+            Next
+        Finally
+            file.Close()
+        End Try
         ' Records are sorted by their field-0 key, so Save writes them in that order rather than
         ' the file's order.
         SortProtos()
@@ -105,6 +108,10 @@ Public Class Form1
     End Sub
 
     Private Sub bSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bSave.Click
+        ' Only a Load that read every record fills the last one; before that there is nothing to write.
+        If ProtosData(ProtosData.Length - 1).data Is Nothing Then
+            Exit Sub
+        End If
         Dim file As New IO.StreamWriter(tPath.Text, False)
         For i = 0 To ProtosData.Length - 1
             file.WriteLine(Join(ProtosData(i).data, vbTab))
@@ -118,7 +125,7 @@ Public Class Form1
 
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Upper bounds, so these hold 1921 records and 401 column descriptions; Load gives the
-        ' category lists their 31 slots.
+        ' category lists a slot for each record.
         ReDim ProtosData(1920)
         ReDim ProtosKeys(1920)
         ReDim ProtosColumns(400)

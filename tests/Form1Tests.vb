@@ -80,10 +80,14 @@ Public Class Form1Tests
 
     <Fact> Public Sub SaveWritesTheRecordsInKeyOrderToThePathInTheBox()
         Dim path As String = WriteTable("t.tab", "obj_t_npc", "obj_t_food")
+        Dim table As String() = IO.File.ReadAllLines(path)
+        Editor.tPath.Text = path
+        Editor.bSave.PerformClick()
+        Assert.Equal(table, IO.File.ReadAllLines(path))
         LoadTable(path)
         Editor.tPath.Text = IO.Path.Combine(Folder, "copy.tab")
         Editor.bSave.PerformClick()
-        Assert.Equal(IO.File.ReadAllLines(path).Reverse(), IO.File.ReadAllLines(Editor.tPath.Text))
+        Assert.Equal(table.Reverse(), IO.File.ReadAllLines(Editor.tPath.Text))
     End Sub
 
     <Fact> Public Sub ResizeFitsTheTreeAndTheListToTheWindowHeight()
@@ -99,5 +103,8 @@ Public Class Form1Tests
         LoadTable(five)
         LoadTable(five)
         Assert.Equal({"a", "b", "c", "d", "e"}, Texts(Editor.TreeView1.Nodes))
+        Dim many As String() = (From n In Enumerable.Range(10, 32) Select "c" & n).ToArray()
+        LoadTable(WriteTable("many.tab", many))
+        Assert.Equal(many, Texts(Editor.TreeView1.Nodes))
     End Sub
 End Class
