@@ -26,7 +26,6 @@ Public Class Form1
 
     Private i As Integer
     Private j As Integer
-    Private k As Integer
 
     ''' <summary>
     ''' Keeps one entry per distinct category text, with the key of the first record seen in it.
@@ -76,14 +75,12 @@ Public Class Form1
         CatCount = 0
         ReDim CatList(ProtosData.Length - 1)
         ReDim CatKeys(ProtosData.Length - 1)
-        Dim temp As String
 
         ' Reads exactly ProtosData.Length lines, so the file must hold at least 1921 records, each
         ' with an integer in field 0 and a category in field 1.
         Try
             For i = 0 To ProtosData.Length - 1
-                temp = file.ReadLine
-                ProtosData(i).data = Split(temp, vbTab)
+                ProtosData(i).data = Split(file.ReadLine, vbTab)
                 ProtosKeys(i) = CInt(ProtosData(i).data(0))
                 CatListAdd(ProtosData(i).data)
             Next
