@@ -131,13 +131,13 @@ Public Class Form1
 
     Private Sub TreeView1_AfterSelect(ByVal sender As System.Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles TreeView1.AfterSelect
         Dim found As Integer
-        Dim temp() As String = Split(TreeView1.SelectedNode.FullPath, "\")
+        Dim pathParts() As String = Split(TreeView1.SelectedNode.FullPath, "\")
         ' Only a record node has a path of category and key; category nodes are ignored.
-        If (temp.Length) <> 2 Then
+        If pathParts.Length <> 2 Then
             Exit Sub
         End If
         For i = 0 To ProtosData.Length - 1
-            If ProtosData(i).data(0) = temp(1) Then
+            If ProtosData(i).data(0) = pathParts(1) Then
                 found = i
                 ' Ends the loop at the first match.
                 i = ProtosData.Length
