@@ -56,7 +56,7 @@ Public Class Form1
     End Sub
 
     Private Sub DisplayProto(ByVal index As Integer)
-        Dim data() As String = ProtosData(index).data
+        Dim data() As String = ProtosData(index).Data
         ListView1.Items.Clear()
         ListView1.BeginUpdate()
         For j = 0 To data.Length - 1
@@ -80,9 +80,9 @@ Public Class Form1
         ' with an integer in field 0 and a category in field 1.
         Try
             For i = 0 To ProtosData.Length - 1
-                ProtosData(i).data = Split(file.ReadLine, vbTab)
-                ProtosKeys(i) = CInt(ProtosData(i).data(0))
-                CatListAdd(ProtosData(i).data)
+                ProtosData(i).Data = Split(file.ReadLine, vbTab)
+                ProtosKeys(i) = CInt(ProtosData(i).Data(0))
+                CatListAdd(ProtosData(i).Data)
             Next
         Finally
             file.Close()
@@ -98,7 +98,7 @@ Public Class Form1
             TreeView1.Nodes.Add(New TreeNode(CatList(i)))
         Next
         For i = 0 To ProtosData.Length - 1
-            TreeView1.Nodes(Array.IndexOf(CatList, ProtosData(i).data(1))).Nodes.Add(New TreeNode(ProtosData(i).data(0)))
+            TreeView1.Nodes(Array.IndexOf(CatList, ProtosData(i).Data(1))).Nodes.Add(New TreeNode(ProtosData(i).Data(0)))
         Next
         TreeView1.EndUpdate()
 
@@ -106,12 +106,12 @@ Public Class Form1
 
     Private Sub bSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bSave.Click
         ' Only a Load that read every record fills the last one; before that there is nothing to write.
-        If ProtosData(ProtosData.Length - 1).data Is Nothing Then
+        If ProtosData(ProtosData.Length - 1).Data Is Nothing Then
             Exit Sub
         End If
         Dim file As New IO.StreamWriter(tPath.Text, False)
         For i = 0 To ProtosData.Length - 1
-            file.WriteLine(Join(ProtosData(i).data, vbTab))
+            file.WriteLine(Join(ProtosData(i).Data, vbTab))
         Next
         file.Close()
     End Sub
@@ -137,7 +137,7 @@ Public Class Form1
             Exit Sub
         End If
         For i = 0 To ProtosData.Length - 1
-            If ProtosData(i).data(0) = pathParts(1) Then
+            If ProtosData(i).Data(0) = pathParts(1) Then
                 found = i
                 ' Ends the loop at the first match.
                 i = ProtosData.Length
